@@ -1,0 +1,14 @@
+<%@ Page AutoEventWireup="false" CodeBehind="ejemplo.aspx.vb" Inherits="samm_componentes.ejemplo" %>
+<%@ Register TagPrefix="samm" Namespace="samm_web" Assembly="sammcomponentes" %>
+<%@ Register TagPrefix="samm" TagName="campoReporte" Src="~/rep_pop_campoReporte.ascx" %>
+<!DOCTYPE html>
+<html>
+<head><title>Campo del reporte</title></head>
+<body>
+    <form id="frm_ejemplo" runat="server">
+        <samm:Popup ID="pop_campoReporte" runat="server">
+            <samm:campoReporte ID="com_campoReporte" runat="server" />
+        </samm:Popup>
+    </form>
+</body>
+</html>
