@@ -3,7 +3,7 @@
 <%@ Register TagPrefix="samm" TagName="campoReporte" Src="~/rep_pop_campoReporte.ascx" %>
 <!DOCTYPE html>
 <html>
-<head><title>Campo del reporte</title></head>
+<head><meta charset="utf-8" /><title>Campo del reporte</title></head>
 <body>
     <form id="frm_ejemplo" runat="server">
         <samm:Popup ID="pop_campoReporte" runat="server">

@@ -101,5 +101,7 @@ Public Class PruebasCampoReporte
         For Each lc_str_campo As String In {"txt_campoReporte", "txt_tabla", "txt_carpoReporteCodigo", "rbl_esParamtero", "rbl_esSerie"}
             Assert.Contains("controltovalidate = ""com_campoReporte_" & lc_str_campo & """", lc_str_html)
         Next
+        ' el script del boton valida (true) y deja el envio al navegador (false): un validador que falla lo detiene
+        Assert.Contains("bti_guardar&quot;,&quot;&quot;,null,false,true,false,false,", lc_str_html)
     End Sub
 End Class
