@@ -18,6 +18,7 @@ fi
 
 cat > /tmp/samm-nginx.conf <<CONF
 pid /tmp/samm-nginx.pid;
+error_log /tmp/samm-nginx.log;
 events {}
 http {
     server {
@@ -33,9 +34,8 @@ http {
 }
 CONF
 pkill -f fastcgi-mono-server4 || true
-[ -f /tmp/samm-nginx.pid ] && nginx -c /tmp/samm-nginx.conf -s stop || true
 setsid fastcgi-mono-server4 /applications=/:$PWD/src /socket=tcp:127.0.0.1:9000 > /tmp/samm-fastcgi.log 2>&1 < /dev/null &
-nginx -c /tmp/samm-nginx.conf
+nginx -c /tmp/samm-nginx.conf -s reload 2> /dev/null || nginx -c /tmp/samm-nginx.conf
 for i in $(seq 60); do
     curl -sf -o /dev/null "http://127.0.0.1:8080/ejemplo.aspx?p=n|0|7" && break
     sleep 2
